@@ -1,0 +1,220 @@
+Imports System.Text.RegularExpressions
+Imports System.Windows.Forms
+Imports Microsoft.Win32
+
+
+Public Class LocatorSuffixEditorForm
+
+
+    ''' <summary>
+    ''' Deleting a pattern leaves the active pattern in the SuffixEditor key as it is, even when the
+    ''' deleted name is the active one.
+    ''' </summary>
+    Private Sub DeleteButton_Click(sender As Object, e As EventArgs) Handles DeleteButton.Click
+
+        'If there's no SuffixEditorSettings key, exit
+        Dim Setting As RegistryKey
+        Setting = My.Computer.Registry.CurrentUser.OpenSubKey("SOFTWARE\VB and VBA Program Settings\SuffixEditorSettings", True)
+
+        If Setting IsNot Nothing Then
+            Dim strSubKeyNames() As String
+            strSubKeyNames = Setting.GetSubKeyNames()
+            Dim strValueNames() As String
+            strValueNames = Setting.GetValueNames()
+
+            'Delete selected key
+            For Each strValueName As String In strValueNames
+                If strValueName = SavedSettingsComboBox.SelectedItem Then
+                    Setting.DeleteValue(strValueName)
+
+                End If
+            Next
+
+            SavedSettingsComboBox.Items.Clear()
+            Dim s() As String
+            s = Setting.GetValueNames
+            For Each name As String In s
+                SavedSettingsComboBox.Items.Add(name)
+            Next
+
+            ' When nothing is left, the fields keep showing the deleted pattern.
+            If Setting.GetValueNames().Length > 0 Then
+                CurrentSelectionName.Text = Setting.GetValueNames()(0).ToString
+                CurrentFindString.Text = Setting.GetValue(CurrentSelectionName.Text)
+                CurrentReplaceString.Text = "$1"
+                CurrentPatternName.Text = CurrentSelectionName.Text
+                ' Setting SelectedItem raises SelectedIndexChanged, which reloads the find text
+                ' from the registry.
+                SavedSettingsComboBox.SelectedItem = CurrentSelectionName.Text
+            End If
+
+        End If
+
+    End Sub
+
+
+    Private Sub LocatorSuffixEditorForm_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        Dim Setting As RegistryKey
+        Setting = My.Computer.Registry.CurrentUser.OpenSubKey("SOFTWARE\VB and VBA Program Settings\SuffixEditorSettings")
+        ' Presets creates both keys. Otherwise this branch needs SuffixEditor to already hold one
+        ' value, the active pattern.
+        If Setting Is Nothing Then 'if ain't exist then I call the presets
+            Presets()
+        Else
+            For Each name As String In Setting.GetValueNames
+                SavedSettingsComboBox.Items.Add(name)
+            Next
+
+            Dim EditorSettings As RegistryKey
+            EditorSettings = My.Computer.Registry.CurrentUser.OpenSubKey("SOFTWARE\VB and VBA Program Settings\SuffixEditor")
+
+
+            ' The SuffixEditor key holds only the active pattern, so its first value name is the
+            ' active name.
+            CurrentSelectionName.Text = EditorSettings.GetValueNames()(0).ToString
+            CurrentFindText.Text = EditorSettings.GetValue(CurrentSelectionName.Text)
+            CurrentReplaceText.Text = "$1"
+            CurrentPatternName.Text = CurrentSelectionName.Text
+            CurrentFindString.Text = CurrentFindText.Text
+            CurrentReplaceString.Text = "$1"
+            SavedSettingsComboBox.SelectedItem = CurrentSelectionName.Text
+
+
+        End If
+    End Sub
+
+    Private Sub OKButton_Click(sender As Object, e As EventArgs) Handles OKButton.Click
+        Form.ActiveForm.Close()
+    End Sub
+
+    Private Sub ResetButton_Click(sender As Object, e As EventArgs) Handles ResetButton.Click
+
+        Dim strMessage As Integer
+        strMessage = MsgBox("Reset deletes all saved settings and restores original presets. Continue?", MsgBoxStyle.OkCancel)
+        ' 1 is MsgBoxResult.Ok. Cancel (2) leaves every saved pattern untouched.
+        If strMessage = 1 Then
+            Dim Setting As RegistryKey
+            Setting = My.Computer.Registry.CurrentUser.OpenSubKey("SOFTWARE\VB and VBA Program Settings\SuffixEditorSettings", True)
+
+            If Setting IsNot Nothing Then
+                Dim strSubKeyNames() As String
+                strSubKeyNames = Setting.GetSubKeyNames()
+                Dim strValueNames() As String
+                strValueNames = Setting.GetValueNames()
+
+                For Each strValueName As String In strValueNames
+                    Setting.DeleteValue(strValueName)
+                Next
+
+                SavedSettingsComboBox.Items.Clear()
+            End If
+
+            Presets()
+        End If
+
+
+    End Sub
+
+
+    Private Sub SaveButton_Click(sender As Object, e As EventArgs) Handles SaveButton.Click
+
+        Dim Setting As RegistryKey
+        Setting = My.Computer.Registry.CurrentUser.OpenSubKey("SOFTWARE\VB and VBA Program Settings\SuffixEditorSettings", True)
+
+        ' SetValue overwrites an existing name, so saving under the same name updates that
+        ' pattern. The SuffixEditorSettings key must already exist.
+        Setting.SetValue(CurrentPatternName.Text, CurrentFindString.Text)
+
+
+        SavedSettingsComboBox.Items.Clear()
+        Dim s() As String
+        s = Setting.GetValueNames
+        For Each name As String In s
+            SavedSettingsComboBox.Items.Add(name)
+        Next
+
+    End Sub
+
+
+    ''' <summary>
+    ''' Only the find pattern is stored, so the replacement is always reset to "$1", the first
+    ''' capture group.
+    ''' </summary>
+    Private Sub SavedSettingsComboBox_Click(sender As Object, e As EventArgs) Handles SavedSettingsComboBox.SelectedIndexChanged
+        CurrentPatternName.Text = SavedSettingsComboBox.SelectedItem
+        Dim Editor As RegistryKey
+        Editor = My.Computer.Registry.CurrentUser.OpenSubKey("SOFTWARE\VB and VBA Program Settings\SuffixEditorSettings")
+        CurrentFindString.Text = Editor.GetValue(CurrentPatternName.Text)
+        CurrentReplaceString.Text = "$1"
+
+    End Sub
+
+    Private Sub SelectButton_Click(sender As Object, e As EventArgs) Handles SelectButton.Click
+        Dim Editor As RegistryKey
+        Editor = My.Computer.Registry.CurrentUser.OpenSubKey("SOFTWARE\VB and VBA Program Settings\SuffixEditor", True)
+        CurrentSelectionName.Text = CurrentPatternName.Text
+        CurrentFindText.Text = CurrentFindString.Text
+        CurrentReplaceText.Text = CurrentReplaceString.Text
+        CurrentSelectionName.Text = CurrentPatternName.Text
+        SavedSettingsComboBox.SelectedItem = SavedSettingsComboBox.SelectedItem
+
+        ' Delete before setting so the key keeps exactly one value, even when the new name equals
+        ' the old one. The load code relies on this.
+        Dim ValToDelete As String
+        ValToDelete = Editor.GetValueNames()(0).ToString
+        Editor.DeleteValue(ValToDelete)
+        Editor.SetValue(CurrentSelectionName.Text, CurrentFindText.Text)
+
+    End Sub
+
+
+    ''' <summary>
+    ''' Tests the active pattern shown in the labels, not the text being edited. For example,
+    ''' "^.*?Plate (\d*?)$" on "Fig Plate 12" gives "12". An invalid pattern makes Regex.Replace
+    ''' throw.
+    ''' </summary>
+    Private Sub TestButton_Click(sender As Object, e As EventArgs) Handles TestButton.Click
+
+        Dim OutPutString As String
+        OutPutString = TestStringText.Text
+        OutPutString = Regex.Replace(OutPutString, CurrentFindText.Text, CurrentReplaceText.Text)
+        MsgBox(OutPutString)
+    End Sub
+
+
+    Private Sub TestStringText_Click(sender As Object, e As EventArgs) Handles TestStringText.Click
+        ' This clears the text on every click, including after the user has typed.
+        TestStringText.Text = ""
+    End Sub
+
+
+    Private Sub Presets()
+        Dim Editor As RegistryKey
+        ' CreateSubKey opens the key if it already exists. Presets overwrite values with the same
+        ' names and leave any other saved names in place. Reset deletes those first.
+        Editor = My.Computer.Registry.CurrentUser.CreateSubKey("SOFTWARE\VB and VBA Program Settings\SuffixEditorSettings")
+        Editor.SetValue("Note Number", "^\d*?nn?(.*?)$")
+        Editor.SetValue("Plate Number", "^.*?Plate (\d*?)$")
+        Editor.SetValue("Chapter", "^.*?(\w*?)\..*?$")
+        SavedSettingsComboBox.Items.Clear()
+        Dim s() As String
+        s = Editor.GetValueNames
+        For Each name As String In s
+            SavedSettingsComboBox.Items.Add(name)
+        Next
+
+
+        Dim EditorSettingsInit As RegistryKey
+        EditorSettingsInit = My.Computer.Registry.CurrentUser.CreateSubKey("SOFTWARE\VB and VBA Program Settings\SuffixEditor")
+        EditorSettingsInit.SetValue("Note Number", "^\d*?nn?(.*?)$")
+        CurrentSelectionName.Text = "Note Number"
+        CurrentFindText.Text = "^\d*?nn?(.*?)$"
+        CurrentReplaceText.Text = "$1"
+        CurrentPatternName.Text = "Note Number"
+        CurrentFindString.Text = "^\d*?nn?(.*?)$"
+        CurrentReplaceString.Text = "$1"
+        SavedSettingsComboBox.SelectedItem = "Note Number"
+
+
+    End Sub
+End Class

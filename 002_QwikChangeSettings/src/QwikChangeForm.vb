@@ -1,0 +1,209 @@
+Imports Microsoft.Win32
+Imports System.Text.RegularExpressions
+
+''' <summary>
+''' Patterns live under two HKCU keys: QwikChangeSettings holds every saved pattern, and QwikChange
+''' holds the one current pattern. Each value is stored as find&lt;~&gt;replace.
+''' </summary>
+Public Class QwikChangeForm
+    Private Sub DeleteButton_Click(sender As Object, e As EventArgs) Handles DeleteButton.Click
+        Dim QwikChangeKey As RegistryKey
+        Dim SavedPatternsKey As RegistryKey
+        Dim SavedPatterns As String()
+        Dim ValueList As String()
+        Dim Index As Integer
+        Dim Item As String
+        ' The key is opened writable so values can be deleted.
+        QwikChangeKey = My.Computer.Registry.CurrentUser.OpenSubKey("SOFTWARE\VB and VBA Program Settings\QwikChangeSettings", True)
+        If QwikChangeKey Is Nothing Then
+            Return
+        End If
+        SavedPatternsKey = QwikChangeKey
+        SavedPatterns = SavedPatternsKey.GetSubKeyNames
+        ValueList = SavedPatternsKey.GetValueNames
+        For Each Item In ValueList
+            If Item = SavedSettingsComboBox.SelectedItem Then
+                SavedPatternsKey.DeleteValue(Item)
+            End If
+        Next
+        SavedSettingsComboBox.Items.Clear()
+        ValueList = SavedPatternsKey.GetValueNames
+        For Each Item In ValueList
+            SavedSettingsComboBox.Items.Add(Item)
+        Next
+        ' The key must still hold at least one value after the delete, or indexing the first name
+        ' throws.
+        CurrentSelectionName.Text = SavedPatternsKey.GetValueNames()(0).ToString
+        ' The lazy first group splits at the first <~>, so "/i1(.*?)/i0<~>""$1""" gives find
+        ' /i1(.*?)/i0 and replace "$1". A value with no <~> doesn't match, so both fields get the
+        ' whole string.
+        CurrentFindString.Text = Regex.Replace(SavedPatternsKey.GetValue(CurrentSelectionName.Text), "^(.*?)<~>(.*?)$", "$1")
+        CurrentReplaceString.Text = Regex.Replace(SavedPatternsKey.GetValue(CurrentSelectionName.Text), "^(.*?)<~>(.*?)$", "$2")
+        CurrentPatternName.Text = CurrentSelectionName.Text
+        SavedSettingsComboBox.SelectedItem = CurrentSelectionName.Text
+    End Sub
+    Private Sub QwikChangeForm_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        Dim QwikChangeKey As RegistryKey
+        Dim SavedPatternsKey As RegistryKey
+        Dim ValueList As String()
+        Dim Index As Integer
+        Dim Item As String
+        QwikChangeKey = My.Computer.Registry.CurrentUser.OpenSubKey("SOFTWARE\VB and VBA Program Settings\QwikChangeSettings")
+        If QwikChangeKey Is Nothing Then
+            Presets()
+        Else
+            SavedPatternsKey = QwikChangeKey
+            ValueList = SavedPatternsKey.GetValueNames
+            For Each Item In ValueList
+                SavedSettingsComboBox.Items.Add(Item)
+            Next
+            Dim CurrentPatremKey As RegistryKey
+            ' This key is created by Presets alongside QwikChangeSettings, so its existence is
+            ' assumed here.
+            CurrentPatremKey = My.Computer.Registry.CurrentUser.OpenSubKey("SOFTWARE\VB and VBA Program Settings\QwikChange")
+            CurrentSelectionName.Text = CurrentPatremKey.GetValueNames()(0).ToString
+            CurrentFindText.Text = Regex.Replace(CurrentPatremKey.GetValue(CurrentSelectionName.Text), "^(.*?)<~>(.*?)$", "$1")
+            CurrentReplaceText.Text = Regex.Replace(CurrentPatremKey.GetValue(CurrentSelectionName.Text), "^(.*?)<~>(.*?)$", "$2")
+            CurrentPatternName.Text = CurrentSelectionName.Text
+            CurrentFindString.Text = CurrentFindText.Text
+            CurrentReplaceString.Text = CurrentReplaceText.Text
+            ' This fires SelectedIndexChanged when the name is in the list, which reloads the find
+            ' and replace boxes from QwikChangeSettings, not from QwikChange.
+            SavedSettingsComboBox.SelectedItem = CurrentSelectionName.Text
+        End If
+    End Sub
+    Private Sub OKButton_Click(sender As Object, e As EventArgs) Handles OKButton.Click
+        ' The active form is this one while its own button is being clicked.
+        Dim F As Form = Form.ActiveForm
+        F.Close()
+        Return
+    End Sub
+    Private Sub SaveButton_Click(sender As Object, e As EventArgs) Handles SaveButton.Click
+        Dim QwikChangeKey As RegistryKey
+        Dim SavedPatremsKey As RegistryKey
+        Dim SavedPatterns As String()
+        Dim ValueList As String()
+        Dim Index As Integer
+        Dim Item As String
+        QwikChangeKey = My.Computer.Registry.CurrentUser.OpenSubKey("SOFTWARE\VB and VBA Program Settings\QwikChangeSettings", True)
+        SavedPatremsKey = QwikChangeKey
+        ' Saving under an existing name overwrites that pattern without asking.
+        SavedPatremsKey.SetValue(CurrentPatternName.Text, CurrentFindString.Text & "<~>" & CurrentReplaceString.Text)
+        SavedSettingsComboBox.Items.Clear()
+        ValueList = SavedPatremsKey.GetValueNames
+        For Each Item In ValueList
+            SavedSettingsComboBox.Items.Add(Item)
+        Next
+    End Sub
+    Private Sub SavedSettingsComboBox_Click(sender As Object, e As EventArgs) Handles SavedSettingsComboBox.SelectedIndexChanged
+        CurrentPatternName.Text = SavedSettingsComboBox.SelectedItem
+        Dim SettingsKey As RegistryKey
+        SettingsKey = My.Computer.Registry.CurrentUser.OpenSubKey("SOFTWARE\VB and VBA Program Settings\QwikChangeSettings")
+        Dim CurrentPattern As String
+        CurrentPattern = SettingsKey.GetValue(CurrentPatternName.Text)
+        CurrentFindString.Text = Regex.Replace(CurrentPattern, "^(.*?)<~>(.*?)$", "$1")
+        CurrentReplaceString.Text = Regex.Replace(CurrentPattern, "^(.*?)<~>(.*?)$", "$2")
+    End Sub
+    Private Sub SelectButton_Click(sender As Object, e As EventArgs) Handles SelectButton.Click
+        Dim QwikChangeKey As RegistryKey
+        QwikChangeKey = My.Computer.Registry.CurrentUser.OpenSubKey("SOFTWARE\VB and VBA Program Settings\QwikChange", True)
+        Dim PresetsKey As RegistryKey
+        PresetsKey = QwikChangeKey
+        CurrentSelectionName.Text = CurrentPatternName.Text
+        CurrentFindText.Text = CurrentFindString.Text
+        CurrentReplaceText.Text = CurrentReplaceString.Text
+        Dim CurrentSelection As String
+        ' This key is meant to hold exactly one value, so the first name is the current selection.
+        ' An empty key makes this index throw.
+        CurrentSelection = PresetsKey.GetValueNames()(0).ToString ' This is a bit of a workaround until more presets are accumulated
+        PresetsKey.DeleteValue(CurrentSelection)                  ' deletes the current setting
+        PresetsKey.SetValue(CurrentSelectionName.Text, CurrentFindText.Text & "<~>" & CurrentReplaceText.Text)  ' Writes a new current setting to the registry as the
+                                                                                                                     ' preset will always be overwritten with the new current settings
+    End Sub
+    Private Sub TestButton_Click(sender As Object, e As EventArgs) Handles TestButton.Click
+        Dim ReplacementString As String
+        ReplacementString = TestStringText.Text
+        ' The test uses the selected current pattern, not the edit boxes, so edits must be
+        ' selected before they can be tested. An invalid find pattern throws from Regex.
+        ReplacementString = Regex.Replace(ReplacementString, CurrentFindText.Text, CurrentReplaceText.Text)
+        MsgBox(ReplacementString)
+        Return
+    End Sub
+    ''' <summary>
+    ''' Every click clears the box, including text the user has typed.
+    ''' </summary>
+    Private Sub TestStringText_Click(sender As Object, e As EventArgs) Handles TestStringText.Click
+        TestStringText.Text = ""
+    End Sub
+    Private Sub ResetButton_Click(sender As Object, e As EventArgs) Handles ResetButton.Click
+        Dim MyMessage As MsgBoxResult
+        MyMessage = MsgBox("Reset deletes all saved settings and restores original presets. Continue?", MsgBoxStyle.OkCancel)
+        If MyMessage = MsgBoxResult.Ok Then
+            Dim QwikChangeKey As RegistryKey
+            Dim SavedPatternsKey As RegistryKey
+            Dim SavedPatterns As String()
+            Dim ValueList As String()
+            Dim Index As Integer
+            Dim Item As String
+            ' If the key is missing there is nothing to delete; Presets creates it.
+            QwikChangeKey = My.Computer.Registry.CurrentUser.OpenSubKey("SOFTWARE\VB and VBA Program Settings\QwikChangeSettings", True)
+            If QwikChangeKey Is Nothing Then
+            Else
+                SavedPatternsKey = QwikChangeKey
+                SavedPatterns = SavedPatternsKey.GetSubKeyNames
+                ValueList = SavedPatternsKey.GetValueNames
+                For Each Item In ValueList
+                    SavedPatternsKey.DeleteValue(Item)
+                Next
+                SavedSettingsComboBox.Items.Clear()
+            End If
+            Presets()
+        End If
+    End Sub
+    Private Sub Presets()
+        Dim QwikChangeKey As RegistryKey
+        QwikChangeKey = My.Computer.Registry.CurrentUser.CreateSubKey("SOFTWARE\VB and VBA Program Settings\QwikChangeSettings")
+        Dim PresetsKey As RegistryKey
+        Dim PresetsSubSelection As String()  ' This will have to be tweaked if more presets are added.
+        Dim PresetsValues As String()
+        Dim Index As Integer
+        Dim PresetsListing As String
+        ' This is where I set presets
+        PresetsKey = QwikChangeKey
+        ' SetValue overwrites a value of the same name, so presets replace edited copies but leave
+        ' other user patterns alone.
+        PresetsKey.SetValue("Create Acronym", "^([A-Z])\w*?\b\s?$<~>$1")
+        ' This preset and Remove Hidden Sort have no <~>, so splitting yields the whole string for
+        ' both find and replace.
+        PresetsKey.SetValue("Plate Number", "^.*?Plate (\d*?)$")
+        PresetsKey.SetValue("Year to End", "^(\d\d\d\d)(.*?)$<~>/z1$1/z0$2 ($1)")
+        PresetsKey.SetValue("Year to Beginning", "^(.*?) \((\d\d\d\d)\)$<~>/z1$2/z0$1 ($2)")
+        PresetsKey.SetValue("Remove Hidden Sort", "^/z1.*?/z0")
+        PresetsKey.SetValue("Italics to Quotes", "/i1(.*?)/i0<~>""$1""")
+        PresetsKey.SetValue("Quotes to Italics", """(.*?)""<~>/i1$1/i0")
+        ' Example: "Doe, Jane (Roe Ann)" becomes "Ann, Roe (Jane Doe)".
+        PresetsKey.SetValue("Name (Old Name)", "^(.*?), (.*?) \((.*) (.*?)\)$<~>$4, $3 ($2 $1)")
+        ' Add new presets here
+        SavedSettingsComboBox.Items.Clear()
+        ' This reads the Presets into the user's settings combo box.
+        PresetsValues = PresetsKey.GetValueNames
+        For Each PresetsListing In PresetsValues
+            SavedSettingsComboBox.Items.Add(PresetsListing)
+        Next
+        ' Then this sets the current key as the first preset
+        Dim CurrentPatremKey As RegistryKey
+        CurrentPatremKey = My.Computer.Registry.CurrentUser.CreateSubKey("SOFTWARE\VB and VBA Program Settings\QwikChange")
+        ' Load and Select read only the first value of this key. Values already in it are not
+        ' removed here.
+        CurrentPatremKey.SetValue("Create Acronym", "^([A-Z])\w*?\b\s?$<~>$1")
+        ' Set default display boxes
+        CurrentSelectionName.Text = "Create Acronym"
+        CurrentFindText.Text = "^([A-Z])\w*?\b\s?$"
+        CurrentReplaceText.Text = "$1"
+        CurrentPatternName.Text = "Create Acronym"
+        CurrentFindString.Text = "^([A-Z])\w*?\b\s?$"
+        CurrentReplaceString.Text = "$1"
+        SavedSettingsComboBox.SelectedItem = "Create Acronym"
+        Return
+    End Sub
+End Class
