@@ -205,6 +205,8 @@ Public Class LocatorSuffixEditorForm
 
 
         Dim EditorSettingsInit As RegistryKey
+        ' The SuffixEditor key must hold exactly one value, so its old values go first.
+        My.Computer.Registry.CurrentUser.DeleteSubKey("SOFTWARE\VB and VBA Program Settings\SuffixEditor", False)
         EditorSettingsInit = My.Computer.Registry.CurrentUser.CreateSubKey("SOFTWARE\VB and VBA Program Settings\SuffixEditor")
         EditorSettingsInit.SetValue("Note Number", "^\d*?nn?(.*?)$")
         CurrentSelectionName.Text = "Note Number"
