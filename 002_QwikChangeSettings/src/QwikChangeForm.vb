@@ -192,9 +192,10 @@ Public Class QwikChangeForm
         Next
         ' Then this sets the current key as the first preset
         Dim CurrentPatremKey As RegistryKey
+        ' Load and Select read only the first value of this key, so its old values are removed
+        ' first.
+        My.Computer.Registry.CurrentUser.DeleteSubKey("SOFTWARE\VB and VBA Program Settings\QwikChange", False)
         CurrentPatremKey = My.Computer.Registry.CurrentUser.CreateSubKey("SOFTWARE\VB and VBA Program Settings\QwikChange")
-        ' Load and Select read only the first value of this key. Values already in it are not
-        ' removed here.
         CurrentPatremKey.SetValue("Create Acronym", "^([A-Z])\w*?\b\s?$<~>$1")
         ' Set default display boxes
         CurrentSelectionName.Text = "Create Acronym"
