@@ -173,12 +173,10 @@ Public Class QwikChangeForm
         ' SetValue overwrites a value of the same name, so presets replace edited copies but leave
         ' other user patterns alone.
         PresetsKey.SetValue("Create Acronym", "^([A-Z])\w*?\b\s?$<~>$1")
-        ' This preset and Remove Hidden Sort have no <~>, so splitting yields the whole string for
-        ' both find and replace.
-        PresetsKey.SetValue("Plate Number", "^.*?Plate (\d*?)$")
+        PresetsKey.SetValue("Plate Number", "^.*?Plate (\d*?)$<~>$1")
         PresetsKey.SetValue("Year to End", "^(\d\d\d\d)(.*?)$<~>/z1$1/z0$2 ($1)")
         PresetsKey.SetValue("Year to Beginning", "^(.*?) \((\d\d\d\d)\)$<~>/z1$2/z0$1 ($2)")
-        PresetsKey.SetValue("Remove Hidden Sort", "^/z1.*?/z0")
+        PresetsKey.SetValue("Remove Hidden Sort", "^/z1.*?/z0<~>")
         PresetsKey.SetValue("Italics to Quotes", "/i1(.*?)/i0<~>""$1""")
         PresetsKey.SetValue("Quotes to Italics", """(.*?)""<~>/i1$1/i0")
         ' Example: "Doe, Jane (Roe Ann)" becomes "Ann, Roe (Jane Doe)".
