@@ -111,10 +111,7 @@ Public Class LocatorTests
     <Fact>
     Public Sub ResetOkRestoresPresetsAndTheOnlyActiveOne()
         Dim F As Form = Open()
-        Fill(F, "Mine", "^(a)$", "$1")
-        Click(F, "SaveButton")
-        Choose(F, "Plate Number")
-        Click(F, "SelectButton")
+        SaveMineAndSelect(F, "Plate Number")
         Answer(F, "ResetButton", DialogResult.OK)
         Assert.Equal(Presets, Dump(Saved))
         Assert.Equal("Note Number=^\d*?nn?(.*?)$", Dump(Active))
@@ -125,10 +122,7 @@ Public Class LocatorTests
     <Fact>
     Public Sub ResetCancelChangesNothing()
         Dim F As Form = Open()
-        Fill(F, "Mine", "^(a)$", "$1")
-        Click(F, "SaveButton")
-        Choose(F, "Plate Number")
-        Click(F, "SelectButton")
+        SaveMineAndSelect(F, "Plate Number")
         Assert.StartsWith("Reset deletes all saved settings", Answer(F, "ResetButton", DialogResult.Cancel))
         Assert.Equal("Chapter|Mine|Note Number|Plate Number", Listed(F))
         Assert.Equal(4, Registry.CurrentUser.OpenSubKey(Root & Saved).ValueCount)

@@ -103,10 +103,7 @@ Public Class QwikChangeTests
     <Fact>
     Public Sub ResetOkRestoresPresetsAndTheOnlyActiveOne()
         Dim F As Form = Open()
-        Fill(F, "Mine", "^(a)$", "$1")
-        Click(F, "SaveButton")
-        Choose(F, "Year to End")
-        Click(F, "SelectButton")
+        SaveMineAndSelect(F, "Year to End")
         Answer(F, "ResetButton", DialogResult.OK)
         Assert.Equal(Presets, Dump(Saved))
         Assert.Equal("Create Acronym=^([A-Z])\w*?\b\s?$<~>$1", Dump(Active))
@@ -117,10 +114,7 @@ Public Class QwikChangeTests
     <Fact>
     Public Sub ResetCancelChangesNothing()
         Dim F As Form = Open()
-        Fill(F, "Mine", "^(a)$", "$1")
-        Click(F, "SaveButton")
-        Choose(F, "Year to End")
-        Click(F, "SelectButton")
+        SaveMineAndSelect(F, "Year to End")
         Assert.StartsWith("Reset deletes all saved settings", Answer(F, "ResetButton", DialogResult.Cancel))
         Assert.Equal(9, Registry.CurrentUser.OpenSubKey(Root & Saved).ValueCount)
         Assert.Equal("Year to End=^(\d\d\d\d)(.*?)$<~>/z1$1/z0$2 ($1)", Dump(Active))

@@ -68,6 +68,14 @@ Public MustInherit Class FormTest
         CType(F.Controls("SavedSettingsComboBox"), ComboBox).SelectedItem = Name
     End Sub
 
+    ''' <summary>Saves a pattern "Mine", then makes the chosen one active: the state that Reset meets.</summary>
+    Protected Shared Sub SaveMineAndSelect(F As Form, Chosen As String)
+        Fill(F, "Mine", "^(a)$", "$1")
+        Click(F, "SaveButton")
+        Choose(F, Chosen)
+        Click(F, "SelectButton")
+    End Sub
+
     Protected Shared Sub Click(F As Form, Name As String)
         CType(F.Controls(Name), Button).PerformClick()
     End Sub
