@@ -63,7 +63,7 @@ Public Class LocatorTests
         Assert.Equal("Chapter=^.*?(\w*?)\..*?$|Note Number=^\d*?nn?(.*?)$", Dump(Saved))
         Assert.Equal("Chapter|Note Number", Listed(F))
         Dim Key As RegistryKey = Registry.CurrentUser.OpenSubKey(Root & Saved)
-        Dim First As String = Key.GetValueNames()(0)
+        Dim First As String = CType(F.Controls("SavedSettingsComboBox"), ComboBox).Items(0)
         Assert.Equal(First & "|" & Key.GetValue(First) & "|$1", Boxes(F))
     End Sub
 
@@ -106,6 +106,9 @@ Public Class LocatorTests
         Assert.Equal("", F.Controls("TestStringText").Text)
         F.Controls("TestStringText").Text = "Fig Plate 12"
         Assert.Equal("12", Answer(F, "TestButton", DialogResult.OK))
+        Fill(F, "Bad", "^(a", "$1")
+        Click(F, "SelectButton")
+        Assert.Contains("^(a", Answer(F, "TestButton", DialogResult.OK))
     End Sub
 
     <Fact>

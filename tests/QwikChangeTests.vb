@@ -66,8 +66,19 @@ Public Class QwikChangeTests
         Assert.Equal(Presets.Replace("|Year to End=^(\d\d\d\d)(.*?)$<~>/z1$1/z0$2 ($1)", ""), Dump(Saved))
         Assert.Equal(Names.Replace("|Year to End", ""), Listed(F))
         Dim Key As RegistryKey = Registry.CurrentUser.OpenSubKey(Root & Saved)
-        Dim First As String = Key.GetValueNames()(0)
+        Dim First As String = CType(F.Controls("SavedSettingsComboBox"), ComboBox).Items(0)
         Assert.Equal(First & "|" & Key.GetValue(First).Replace("<~>", "|"), Boxes(F))
+    End Sub
+
+    <Fact>
+    Public Sub DeleteOfTheLastPatternKeepsTheFields()
+        Seed(Saved, "Mine", "^(a)$<~>b$1")
+        Seed(Active, "Mine", "^(a)$<~>b$1")
+        Dim F As Form = Open()
+        Click(F, "DeleteButton")
+        Assert.Equal("", Dump(Saved))
+        Assert.Equal("", Listed(F))
+        Assert.Equal("Mine|^(a)$|b$1", Boxes(F))
     End Sub
 
     <Fact>
@@ -98,6 +109,9 @@ Public Class QwikChangeTests
         Assert.Equal("", F.Controls("TestStringText").Text)
         F.Controls("TestStringText").Text = "Fig Plate 12"
         Assert.Equal("12", Answer(F, "TestButton", DialogResult.OK))
+        Fill(F, "Bad", "^(a", "$1")
+        Click(F, "SelectButton")
+        Assert.Contains("^(a", Answer(F, "TestButton", DialogResult.OK))
     End Sub
 
     <Fact>

@@ -47,6 +47,7 @@ Public Class LocatorSuffixEditorForm
                 ' from the registry.
                 SavedSettingsComboBox.SelectedItem = CurrentSelectionName.Text
             End If
+            Setting.Close()
 
         End If
 
@@ -78,6 +79,8 @@ Public Class LocatorSuffixEditorForm
             CurrentFindString.Text = CurrentFindText.Text
             CurrentReplaceString.Text = "$1"
             SavedSettingsComboBox.SelectedItem = CurrentSelectionName.Text
+            EditorSettings.Close()
+            Setting.Close()
 
 
         End If
@@ -107,6 +110,7 @@ Public Class LocatorSuffixEditorForm
                 Next
 
                 SavedSettingsComboBox.Items.Clear()
+                Setting.Close()
             End If
 
             Presets()
@@ -132,6 +136,7 @@ Public Class LocatorSuffixEditorForm
         For Each name As String In s
             SavedSettingsComboBox.Items.Add(name)
         Next
+        Setting.Close()
 
     End Sub
 
@@ -145,6 +150,7 @@ Public Class LocatorSuffixEditorForm
         Dim Editor As RegistryKey
         Editor = My.Computer.Registry.CurrentUser.OpenSubKey("SOFTWARE\VB and VBA Program Settings\SuffixEditorSettings")
         CurrentFindString.Text = Editor.GetValue(CurrentPatternName.Text)
+        Editor.Close()
         CurrentReplaceString.Text = "$1"
 
     End Sub
@@ -164,20 +170,24 @@ Public Class LocatorSuffixEditorForm
         ValToDelete = Editor.GetValueNames()(0).ToString
         Editor.DeleteValue(ValToDelete)
         Editor.SetValue(CurrentSelectionName.Text, CurrentFindText.Text)
+        Editor.Close()
 
     End Sub
 
 
     ''' <summary>
     ''' Tests the active pattern shown in the labels, not the text being edited. For example,
-    ''' "^.*?Plate (\d*?)$" on "Fig Plate 12" gives "12". An invalid pattern makes Regex.Replace
-    ''' throw.
+    ''' "^.*?Plate (\d*?)$" on "Fig Plate 12" gives "12". An invalid pattern shows its parse error.
     ''' </summary>
     Private Sub TestButton_Click(sender As Object, e As EventArgs) Handles TestButton.Click
 
         Dim OutPutString As String
         OutPutString = TestStringText.Text
-        OutPutString = Regex.Replace(OutPutString, CurrentFindText.Text, CurrentReplaceText.Text)
+        Try
+            OutPutString = Regex.Replace(OutPutString, CurrentFindText.Text, CurrentReplaceText.Text)
+        Catch ex As ArgumentException
+            OutPutString = ex.Message
+        End Try
         MsgBox(OutPutString)
     End Sub
 
@@ -216,6 +226,8 @@ Public Class LocatorSuffixEditorForm
         CurrentFindString.Text = "^\d*?nn?(.*?)$"
         CurrentReplaceString.Text = "$1"
         SavedSettingsComboBox.SelectedItem = "Note Number"
+        EditorSettingsInit.Close()
+        Editor.Close()
 
 
     End Sub

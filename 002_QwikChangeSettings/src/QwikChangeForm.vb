@@ -31,16 +31,18 @@ Public Class QwikChangeForm
         For Each Item In ValueList
             SavedSettingsComboBox.Items.Add(Item)
         Next
-        ' The key must still hold at least one value after the delete, or indexing the first name
-        ' throws.
-        CurrentSelectionName.Text = SavedPatternsKey.GetValueNames()(0).ToString
-        ' The lazy first group splits at the first <~>, so "/i1(.*?)/i0<~>""$1""" gives find
-        ' /i1(.*?)/i0 and replace "$1". A value with no <~> doesn't match, so both fields get the
-        ' whole string.
-        CurrentFindString.Text = Regex.Replace(SavedPatternsKey.GetValue(CurrentSelectionName.Text), "^(.*?)<~>(.*?)$", "$1")
-        CurrentReplaceString.Text = Regex.Replace(SavedPatternsKey.GetValue(CurrentSelectionName.Text), "^(.*?)<~>(.*?)$", "$2")
-        CurrentPatternName.Text = CurrentSelectionName.Text
-        SavedSettingsComboBox.SelectedItem = CurrentSelectionName.Text
+        ' When nothing is left, the fields keep showing the deleted pattern.
+        If SavedPatternsKey.GetValueNames().Length > 0 Then
+            CurrentSelectionName.Text = SavedPatternsKey.GetValueNames()(0).ToString
+            ' The lazy first group splits at the first <~>, so "/i1(.*?)/i0<~>""$1""" gives find
+            ' /i1(.*?)/i0 and replace "$1". A value with no <~> doesn't match, so both fields get the
+            ' whole string.
+            CurrentFindString.Text = Regex.Replace(SavedPatternsKey.GetValue(CurrentSelectionName.Text), "^(.*?)<~>(.*?)$", "$1")
+            CurrentReplaceString.Text = Regex.Replace(SavedPatternsKey.GetValue(CurrentSelectionName.Text), "^(.*?)<~>(.*?)$", "$2")
+            CurrentPatternName.Text = CurrentSelectionName.Text
+            SavedSettingsComboBox.SelectedItem = CurrentSelectionName.Text
+        End If
+        SavedPatternsKey.Close()
     End Sub
     Private Sub QwikChangeForm_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Dim QwikChangeKey As RegistryKey
@@ -70,6 +72,8 @@ Public Class QwikChangeForm
             ' This fires SelectedIndexChanged when the name is in the list, which reloads the find
             ' and replace boxes from QwikChangeSettings, not from QwikChange.
             SavedSettingsComboBox.SelectedItem = CurrentSelectionName.Text
+            CurrentPatremKey.Close()
+            SavedPatternsKey.Close()
         End If
     End Sub
     Private Sub OKButton_Click(sender As Object, e As EventArgs) Handles OKButton.Click
@@ -94,6 +98,7 @@ Public Class QwikChangeForm
         For Each Item In ValueList
             SavedSettingsComboBox.Items.Add(Item)
         Next
+        SavedPatremsKey.Close()
     End Sub
     Private Sub SavedSettingsComboBox_Click(sender As Object, e As EventArgs) Handles SavedSettingsComboBox.SelectedIndexChanged
         CurrentPatternName.Text = SavedSettingsComboBox.SelectedItem
@@ -101,6 +106,7 @@ Public Class QwikChangeForm
         SettingsKey = My.Computer.Registry.CurrentUser.OpenSubKey("SOFTWARE\VB and VBA Program Settings\QwikChangeSettings")
         Dim CurrentPattern As String
         CurrentPattern = SettingsKey.GetValue(CurrentPatternName.Text)
+        SettingsKey.Close()
         CurrentFindString.Text = Regex.Replace(CurrentPattern, "^(.*?)<~>(.*?)$", "$1")
         CurrentReplaceString.Text = Regex.Replace(CurrentPattern, "^(.*?)<~>(.*?)$", "$2")
     End Sub
@@ -119,13 +125,18 @@ Public Class QwikChangeForm
         PresetsKey.DeleteValue(CurrentSelection)                  ' deletes the current setting
         PresetsKey.SetValue(CurrentSelectionName.Text, CurrentFindText.Text & "<~>" & CurrentReplaceText.Text)  ' Writes a new current setting to the registry as the
                                                                                                                      ' preset will always be overwritten with the new current settings
+        PresetsKey.Close()
     End Sub
     Private Sub TestButton_Click(sender As Object, e As EventArgs) Handles TestButton.Click
         Dim ReplacementString As String
         ReplacementString = TestStringText.Text
         ' The test uses the selected current pattern, not the edit boxes, so edits must be
-        ' selected before they can be tested. An invalid find pattern throws from Regex.
-        ReplacementString = Regex.Replace(ReplacementString, CurrentFindText.Text, CurrentReplaceText.Text)
+        ' selected before they can be tested. An invalid find pattern shows its parse error.
+        Try
+            ReplacementString = Regex.Replace(ReplacementString, CurrentFindText.Text, CurrentReplaceText.Text)
+        Catch ex As ArgumentException
+            ReplacementString = ex.Message
+        End Try
         MsgBox(ReplacementString)
         Return
     End Sub
@@ -156,6 +167,7 @@ Public Class QwikChangeForm
                     SavedPatternsKey.DeleteValue(Item)
                 Next
                 SavedSettingsComboBox.Items.Clear()
+                SavedPatternsKey.Close()
             End If
             Presets()
         End If
@@ -203,6 +215,8 @@ Public Class QwikChangeForm
         CurrentFindString.Text = "^([A-Z])\w*?\b\s?$"
         CurrentReplaceString.Text = "$1"
         SavedSettingsComboBox.SelectedItem = "Create Acronym"
+        CurrentPatremKey.Close()
+        PresetsKey.Close()
         Return
     End Sub
 End Class
