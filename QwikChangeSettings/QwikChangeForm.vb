@@ -59,20 +59,20 @@ Public Class QwikChangeForm
             For Each Item In ValueList
                 SavedSettingsComboBox.Items.Add(Item)
             Next
-            Dim CurrentPatremKey As RegistryKey
+            Dim CurrentPatternKey As RegistryKey
             ' This key is created by Presets alongside QwikChangeSettings, so its existence is
             ' assumed here.
-            CurrentPatremKey = My.Computer.Registry.CurrentUser.OpenSubKey("SOFTWARE\VB and VBA Program Settings\QwikChange")
-            CurrentSelectionName.Text = CurrentPatremKey.GetValueNames()(0).ToString
-            CurrentFindText.Text = Regex.Replace(CurrentPatremKey.GetValue(CurrentSelectionName.Text), "^(.*?)<~>(.*?)$", "$1")
-            CurrentReplaceText.Text = Regex.Replace(CurrentPatremKey.GetValue(CurrentSelectionName.Text), "^(.*?)<~>(.*?)$", "$2")
+            CurrentPatternKey = My.Computer.Registry.CurrentUser.OpenSubKey("SOFTWARE\VB and VBA Program Settings\QwikChange")
+            CurrentSelectionName.Text = CurrentPatternKey.GetValueNames()(0).ToString
+            CurrentFindText.Text = Regex.Replace(CurrentPatternKey.GetValue(CurrentSelectionName.Text), "^(.*?)<~>(.*?)$", "$1")
+            CurrentReplaceText.Text = Regex.Replace(CurrentPatternKey.GetValue(CurrentSelectionName.Text), "^(.*?)<~>(.*?)$", "$2")
             CurrentPatternName.Text = CurrentSelectionName.Text
             CurrentFindString.Text = CurrentFindText.Text
             CurrentReplaceString.Text = CurrentReplaceText.Text
             ' This fires SelectedIndexChanged when the name is in the list, which reloads the find
             ' and replace boxes from QwikChangeSettings, not from QwikChange.
             SavedSettingsComboBox.SelectedItem = CurrentSelectionName.Text
-            CurrentPatremKey.Close()
+            CurrentPatternKey.Close()
             SavedPatternsKey.Close()
         End If
     End Sub
@@ -84,21 +84,21 @@ Public Class QwikChangeForm
     End Sub
     Private Sub SaveButton_Click(sender As Object, e As EventArgs) Handles SaveButton.Click
         Dim QwikChangeKey As RegistryKey
-        Dim SavedPatremsKey As RegistryKey
+        Dim SavedPatternsKey As RegistryKey
         Dim SavedPatterns As String()
         Dim ValueList As String()
         Dim Index As Integer
         Dim Item As String
         QwikChangeKey = My.Computer.Registry.CurrentUser.OpenSubKey("SOFTWARE\VB and VBA Program Settings\QwikChangeSettings", True)
-        SavedPatremsKey = QwikChangeKey
+        SavedPatternsKey = QwikChangeKey
         ' Saving under an existing name overwrites that pattern without asking.
-        SavedPatremsKey.SetValue(CurrentPatternName.Text, CurrentFindString.Text & "<~>" & CurrentReplaceString.Text)
+        SavedPatternsKey.SetValue(CurrentPatternName.Text, CurrentFindString.Text & "<~>" & CurrentReplaceString.Text)
         SavedSettingsComboBox.Items.Clear()
-        ValueList = SavedPatremsKey.GetValueNames
+        ValueList = SavedPatternsKey.GetValueNames
         For Each Item In ValueList
             SavedSettingsComboBox.Items.Add(Item)
         Next
-        SavedPatremsKey.Close()
+        SavedPatternsKey.Close()
     End Sub
     Private Sub SavedSettingsComboBox_Click(sender As Object, e As EventArgs) Handles SavedSettingsComboBox.SelectedIndexChanged
         CurrentPatternName.Text = SavedSettingsComboBox.SelectedItem
@@ -201,12 +201,12 @@ Public Class QwikChangeForm
             SavedSettingsComboBox.Items.Add(PresetsListing)
         Next
         ' Then this sets the current key as the first preset
-        Dim CurrentPatremKey As RegistryKey
+        Dim CurrentPatternKey As RegistryKey
         ' Load and Select read only the first value of this key, so its old values are removed
         ' first.
         My.Computer.Registry.CurrentUser.DeleteSubKey("SOFTWARE\VB and VBA Program Settings\QwikChange", False)
-        CurrentPatremKey = My.Computer.Registry.CurrentUser.CreateSubKey("SOFTWARE\VB and VBA Program Settings\QwikChange")
-        CurrentPatremKey.SetValue("Create Acronym", "^([A-Z])\w*?\b\s?$<~>$1")
+        CurrentPatternKey = My.Computer.Registry.CurrentUser.CreateSubKey("SOFTWARE\VB and VBA Program Settings\QwikChange")
+        CurrentPatternKey.SetValue("Create Acronym", "^([A-Z])\w*?\b\s?$<~>$1")
         ' Set default display boxes
         CurrentSelectionName.Text = "Create Acronym"
         CurrentFindText.Text = "^([A-Z])\w*?\b\s?$"
@@ -215,7 +215,7 @@ Public Class QwikChangeForm
         CurrentFindString.Text = "^([A-Z])\w*?\b\s?$"
         CurrentReplaceString.Text = "$1"
         SavedSettingsComboBox.SelectedItem = "Create Acronym"
-        CurrentPatremKey.Close()
+        CurrentPatternKey.Close()
         PresetsKey.Close()
         Return
     End Sub
