@@ -7,19 +7,14 @@ Imports System.Text.RegularExpressions
 ''' </summary>
 Public Class QwikChangeForm
     Private Sub DeleteButton_Click(sender As Object, e As EventArgs) Handles DeleteButton.Click
-        Dim QwikChangeKey As RegistryKey
         Dim SavedPatternsKey As RegistryKey
-        Dim SavedPatterns As String()
         Dim ValueList As String()
-        Dim Index As Integer
         Dim Item As String
         ' The key is opened writable so values can be deleted.
-        QwikChangeKey = My.Computer.Registry.CurrentUser.OpenSubKey("SOFTWARE\VB and VBA Program Settings\QwikChangeSettings", True)
-        If QwikChangeKey Is Nothing Then
+        SavedPatternsKey = My.Computer.Registry.CurrentUser.OpenSubKey("SOFTWARE\VB and VBA Program Settings\QwikChangeSettings", True)
+        If SavedPatternsKey Is Nothing Then
             Return
         End If
-        SavedPatternsKey = QwikChangeKey
-        SavedPatterns = SavedPatternsKey.GetSubKeyNames
         ValueList = SavedPatternsKey.GetValueNames
         For Each Item In ValueList
             If Item = SavedSettingsComboBox.SelectedItem Then
@@ -33,7 +28,7 @@ Public Class QwikChangeForm
         Next
         ' When nothing is left, the fields keep showing the deleted pattern.
         If SavedPatternsKey.GetValueNames().Length > 0 Then
-            CurrentSelectionName.Text = SavedPatternsKey.GetValueNames()(0).ToString
+            CurrentSelectionName.Text = SavedPatternsKey.GetValueNames()(0)
             ' The lazy first group splits at the first <~>, so "/i1(.*?)/i0<~>""$1""" gives find
             ' /i1(.*?)/i0 and replace "$1". A value with no <~> doesn't match, so both fields get the
             ' whole string.
@@ -45,16 +40,13 @@ Public Class QwikChangeForm
         SavedPatternsKey.Close()
     End Sub
     Private Sub QwikChangeForm_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        Dim QwikChangeKey As RegistryKey
         Dim SavedPatternsKey As RegistryKey
         Dim ValueList As String()
-        Dim Index As Integer
         Dim Item As String
-        QwikChangeKey = My.Computer.Registry.CurrentUser.OpenSubKey("SOFTWARE\VB and VBA Program Settings\QwikChangeSettings")
-        If QwikChangeKey Is Nothing Then
+        SavedPatternsKey = My.Computer.Registry.CurrentUser.OpenSubKey("SOFTWARE\VB and VBA Program Settings\QwikChangeSettings")
+        If SavedPatternsKey Is Nothing Then
             Presets()
         Else
-            SavedPatternsKey = QwikChangeKey
             ValueList = SavedPatternsKey.GetValueNames
             For Each Item In ValueList
                 SavedSettingsComboBox.Items.Add(Item)
@@ -63,7 +55,7 @@ Public Class QwikChangeForm
             ' This key is created by Presets alongside QwikChangeSettings, so its existence is
             ' assumed here.
             CurrentPatternKey = My.Computer.Registry.CurrentUser.OpenSubKey("SOFTWARE\VB and VBA Program Settings\QwikChange")
-            CurrentSelectionName.Text = CurrentPatternKey.GetValueNames()(0).ToString
+            CurrentSelectionName.Text = CurrentPatternKey.GetValueNames()(0)
             CurrentFindText.Text = Regex.Replace(CurrentPatternKey.GetValue(CurrentSelectionName.Text), "^(.*?)<~>(.*?)$", "$1")
             CurrentReplaceText.Text = Regex.Replace(CurrentPatternKey.GetValue(CurrentSelectionName.Text), "^(.*?)<~>(.*?)$", "$2")
             CurrentPatternName.Text = CurrentSelectionName.Text
@@ -78,19 +70,13 @@ Public Class QwikChangeForm
     End Sub
     Private Sub OKButton_Click(sender As Object, e As EventArgs) Handles OKButton.Click
         ' The active form is this one while its own button is being clicked.
-        Dim F As Form = Form.ActiveForm
-        F.Close()
-        Return
+        Form.ActiveForm.Close()
     End Sub
     Private Sub SaveButton_Click(sender As Object, e As EventArgs) Handles SaveButton.Click
-        Dim QwikChangeKey As RegistryKey
         Dim SavedPatternsKey As RegistryKey
-        Dim SavedPatterns As String()
         Dim ValueList As String()
-        Dim Index As Integer
         Dim Item As String
-        QwikChangeKey = My.Computer.Registry.CurrentUser.OpenSubKey("SOFTWARE\VB and VBA Program Settings\QwikChangeSettings", True)
-        SavedPatternsKey = QwikChangeKey
+        SavedPatternsKey = My.Computer.Registry.CurrentUser.OpenSubKey("SOFTWARE\VB and VBA Program Settings\QwikChangeSettings", True)
         ' Saving under an existing name overwrites that pattern without asking.
         SavedPatternsKey.SetValue(CurrentPatternName.Text, CurrentFindString.Text & "<~>" & CurrentReplaceString.Text)
         SavedSettingsComboBox.Items.Clear()
@@ -111,21 +97,19 @@ Public Class QwikChangeForm
         CurrentReplaceString.Text = Regex.Replace(CurrentPattern, "^(.*?)<~>(.*?)$", "$2")
     End Sub
     Private Sub SelectButton_Click(sender As Object, e As EventArgs) Handles SelectButton.Click
-        Dim QwikChangeKey As RegistryKey
-        QwikChangeKey = My.Computer.Registry.CurrentUser.OpenSubKey("SOFTWARE\VB and VBA Program Settings\QwikChange", True)
-        Dim PresetsKey As RegistryKey
-        PresetsKey = QwikChangeKey
+        Dim CurrentPatternKey As RegistryKey
+        CurrentPatternKey = My.Computer.Registry.CurrentUser.OpenSubKey("SOFTWARE\VB and VBA Program Settings\QwikChange", True)
         CurrentSelectionName.Text = CurrentPatternName.Text
         CurrentFindText.Text = CurrentFindString.Text
         CurrentReplaceText.Text = CurrentReplaceString.Text
         Dim CurrentSelection As String
         ' This key is meant to hold exactly one value, so the first name is the current selection.
         ' An empty key makes this index throw.
-        CurrentSelection = PresetsKey.GetValueNames()(0).ToString ' This is a bit of a workaround until more presets are accumulated
-        PresetsKey.DeleteValue(CurrentSelection)                  ' deletes the current setting
-        PresetsKey.SetValue(CurrentSelectionName.Text, CurrentFindText.Text & "<~>" & CurrentReplaceText.Text)  ' Writes a new current setting to the registry as the
-                                                                                                                     ' preset will always be overwritten with the new current settings
-        PresetsKey.Close()
+        CurrentSelection = CurrentPatternKey.GetValueNames()(0) ' This is a bit of a workaround until more presets are accumulated
+        CurrentPatternKey.DeleteValue(CurrentSelection)                  ' deletes the current setting
+        CurrentPatternKey.SetValue(CurrentSelectionName.Text, CurrentFindText.Text & "<~>" & CurrentReplaceText.Text)  ' Writes a new current setting to the registry as the
+                                                                                                                            ' preset will always be overwritten with the new current settings
+        CurrentPatternKey.Close()
     End Sub
     Private Sub TestButton_Click(sender As Object, e As EventArgs) Handles TestButton.Click
         Dim ReplacementString As String
@@ -138,7 +122,6 @@ Public Class QwikChangeForm
             ReplacementString = ex.Message
         End Try
         MsgBox(ReplacementString)
-        Return
     End Sub
     ''' <summary>
     ''' Every click clears the box, including text the user has typed.
@@ -150,18 +133,12 @@ Public Class QwikChangeForm
         Dim MyMessage As MsgBoxResult
         MyMessage = MsgBox("Reset deletes all saved settings and restores original presets. Continue?", MsgBoxStyle.OkCancel)
         If MyMessage = MsgBoxResult.Ok Then
-            Dim QwikChangeKey As RegistryKey
             Dim SavedPatternsKey As RegistryKey
-            Dim SavedPatterns As String()
             Dim ValueList As String()
-            Dim Index As Integer
             Dim Item As String
             ' If the key is missing there is nothing to delete; Presets creates it.
-            QwikChangeKey = My.Computer.Registry.CurrentUser.OpenSubKey("SOFTWARE\VB and VBA Program Settings\QwikChangeSettings", True)
-            If QwikChangeKey Is Nothing Then
-            Else
-                SavedPatternsKey = QwikChangeKey
-                SavedPatterns = SavedPatternsKey.GetSubKeyNames
+            SavedPatternsKey = My.Computer.Registry.CurrentUser.OpenSubKey("SOFTWARE\VB and VBA Program Settings\QwikChangeSettings", True)
+            If SavedPatternsKey IsNot Nothing Then
                 ValueList = SavedPatternsKey.GetValueNames
                 For Each Item In ValueList
                     SavedPatternsKey.DeleteValue(Item)
@@ -173,15 +150,11 @@ Public Class QwikChangeForm
         End If
     End Sub
     Private Sub Presets()
-        Dim QwikChangeKey As RegistryKey
-        QwikChangeKey = My.Computer.Registry.CurrentUser.CreateSubKey("SOFTWARE\VB and VBA Program Settings\QwikChangeSettings")
         Dim PresetsKey As RegistryKey
-        Dim PresetsSubSelection As String()  ' This will have to be tweaked if more presets are added.
         Dim PresetsValues As String()
-        Dim Index As Integer
         Dim PresetsListing As String
         ' This is where I set presets
-        PresetsKey = QwikChangeKey
+        PresetsKey = My.Computer.Registry.CurrentUser.CreateSubKey("SOFTWARE\VB and VBA Program Settings\QwikChangeSettings")
         ' SetValue overwrites a value of the same name, so presets replace edited copies but leave
         ' other user patterns alone.
         PresetsKey.SetValue("Create Acronym", "^([A-Z])\w*?\b\s?$<~>$1")
@@ -217,6 +190,5 @@ Public Class QwikChangeForm
         SavedSettingsComboBox.SelectedItem = "Create Acronym"
         CurrentPatternKey.Close()
         PresetsKey.Close()
-        Return
     End Sub
 End Class
