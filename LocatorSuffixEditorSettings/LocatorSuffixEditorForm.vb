@@ -66,20 +66,20 @@ Public Class LocatorSuffixEditorForm
                 SavedSettingsComboBox.Items.Add(name)
             Next
 
-            Dim EditorSettings As RegistryKey
-            EditorSettings = My.Computer.Registry.CurrentUser.OpenSubKey("SOFTWARE\VB and VBA Program Settings\SuffixEditor")
+            Dim Editor As RegistryKey
+            Editor = My.Computer.Registry.CurrentUser.OpenSubKey("SOFTWARE\VB and VBA Program Settings\SuffixEditor")
 
 
             ' The SuffixEditor key holds only the active pattern, so its first value name is the
             ' active name.
-            CurrentSelectionName.Text = EditorSettings.GetValueNames()(0).ToString
-            CurrentFindText.Text = EditorSettings.GetValue(CurrentSelectionName.Text)
+            CurrentSelectionName.Text = Editor.GetValueNames()(0).ToString
+            CurrentFindText.Text = Editor.GetValue(CurrentSelectionName.Text)
             CurrentReplaceText.Text = "$1"
             CurrentPatternName.Text = CurrentSelectionName.Text
             CurrentFindString.Text = CurrentFindText.Text
             CurrentReplaceString.Text = "$1"
             SavedSettingsComboBox.SelectedItem = CurrentSelectionName.Text
-            EditorSettings.Close()
+            Editor.Close()
             Setting.Close()
 
 
@@ -147,10 +147,10 @@ Public Class LocatorSuffixEditorForm
     ''' </summary>
     Private Sub SavedSettingsComboBox_Click(sender As Object, e As EventArgs) Handles SavedSettingsComboBox.SelectedIndexChanged
         CurrentPatternName.Text = SavedSettingsComboBox.SelectedItem
-        Dim Editor As RegistryKey
-        Editor = My.Computer.Registry.CurrentUser.OpenSubKey("SOFTWARE\VB and VBA Program Settings\SuffixEditorSettings")
-        CurrentFindString.Text = Editor.GetValue(CurrentPatternName.Text)
-        Editor.Close()
+        Dim Setting As RegistryKey
+        Setting = My.Computer.Registry.CurrentUser.OpenSubKey("SOFTWARE\VB and VBA Program Settings\SuffixEditorSettings")
+        CurrentFindString.Text = Setting.GetValue(CurrentPatternName.Text)
+        Setting.Close()
         CurrentReplaceString.Text = "$1"
 
     End Sub
@@ -199,26 +199,26 @@ Public Class LocatorSuffixEditorForm
 
 
     Private Sub Presets()
-        Dim Editor As RegistryKey
+        Dim Setting As RegistryKey
         ' CreateSubKey opens the key if it already exists. Presets overwrite values with the same
         ' names and leave any other saved names in place. Reset deletes those first.
-        Editor = My.Computer.Registry.CurrentUser.CreateSubKey("SOFTWARE\VB and VBA Program Settings\SuffixEditorSettings")
-        Editor.SetValue("Note Number", "^\d*?nn?(.*?)$")
-        Editor.SetValue("Plate Number", "^.*?Plate (\d*?)$")
-        Editor.SetValue("Chapter", "^.*?(\w*?)\..*?$")
+        Setting = My.Computer.Registry.CurrentUser.CreateSubKey("SOFTWARE\VB and VBA Program Settings\SuffixEditorSettings")
+        Setting.SetValue("Note Number", "^\d*?nn?(.*?)$")
+        Setting.SetValue("Plate Number", "^.*?Plate (\d*?)$")
+        Setting.SetValue("Chapter", "^.*?(\w*?)\..*?$")
         SavedSettingsComboBox.Items.Clear()
         Dim s() As String
-        s = Editor.GetValueNames
+        s = Setting.GetValueNames
         For Each name As String In s
             SavedSettingsComboBox.Items.Add(name)
         Next
 
 
-        Dim EditorSettingsInit As RegistryKey
+        Dim Editor As RegistryKey
         ' The SuffixEditor key must hold exactly one value, so its old values go first.
         My.Computer.Registry.CurrentUser.DeleteSubKey("SOFTWARE\VB and VBA Program Settings\SuffixEditor", False)
-        EditorSettingsInit = My.Computer.Registry.CurrentUser.CreateSubKey("SOFTWARE\VB and VBA Program Settings\SuffixEditor")
-        EditorSettingsInit.SetValue("Note Number", "^\d*?nn?(.*?)$")
+        Editor = My.Computer.Registry.CurrentUser.CreateSubKey("SOFTWARE\VB and VBA Program Settings\SuffixEditor")
+        Editor.SetValue("Note Number", "^\d*?nn?(.*?)$")
         CurrentSelectionName.Text = "Note Number"
         CurrentFindText.Text = "^\d*?nn?(.*?)$"
         CurrentReplaceText.Text = "$1"
@@ -226,8 +226,8 @@ Public Class LocatorSuffixEditorForm
         CurrentFindString.Text = "^\d*?nn?(.*?)$"
         CurrentReplaceString.Text = "$1"
         SavedSettingsComboBox.SelectedItem = "Note Number"
-        EditorSettingsInit.Close()
         Editor.Close()
+        Setting.Close()
 
 
     End Sub
