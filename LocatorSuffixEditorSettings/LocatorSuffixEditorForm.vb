@@ -17,8 +17,6 @@ Public Class LocatorSuffixEditorForm
         Setting = My.Computer.Registry.CurrentUser.OpenSubKey("SOFTWARE\VB and VBA Program Settings\SuffixEditorSettings", True)
 
         If Setting IsNot Nothing Then
-            Dim strSubKeyNames() As String
-            strSubKeyNames = Setting.GetSubKeyNames()
             Dim strValueNames() As String
             strValueNames = Setting.GetValueNames()
 
@@ -39,7 +37,7 @@ Public Class LocatorSuffixEditorForm
 
             ' When nothing is left, the fields keep showing the deleted pattern.
             If Setting.GetValueNames().Length > 0 Then
-                CurrentSelectionName.Text = Setting.GetValueNames()(0).ToString
+                CurrentSelectionName.Text = Setting.GetValueNames()(0)
                 CurrentFindString.Text = Setting.GetValue(CurrentSelectionName.Text)
                 CurrentReplaceString.Text = "$1"
                 CurrentPatternName.Text = CurrentSelectionName.Text
@@ -72,7 +70,7 @@ Public Class LocatorSuffixEditorForm
 
             ' The SuffixEditor key holds only the active pattern, so its first value name is the
             ' active name.
-            CurrentSelectionName.Text = Editor.GetValueNames()(0).ToString
+            CurrentSelectionName.Text = Editor.GetValueNames()(0)
             CurrentFindText.Text = Editor.GetValue(CurrentSelectionName.Text)
             CurrentReplaceText.Text = "$1"
             CurrentPatternName.Text = CurrentSelectionName.Text
@@ -92,16 +90,14 @@ Public Class LocatorSuffixEditorForm
 
     Private Sub ResetButton_Click(sender As Object, e As EventArgs) Handles ResetButton.Click
 
-        Dim strMessage As Integer
-        strMessage = MsgBox("Reset deletes all saved settings and restores original presets. Continue?", MsgBoxStyle.OkCancel)
-        ' 1 is MsgBoxResult.Ok. Cancel (2) leaves every saved pattern untouched.
-        If strMessage = 1 Then
+        Dim MyMessage As MsgBoxResult
+        MyMessage = MsgBox("Reset deletes all saved settings and restores original presets. Continue?", MsgBoxStyle.OkCancel)
+        ' Cancel leaves every saved pattern untouched.
+        If MyMessage = MsgBoxResult.Ok Then
             Dim Setting As RegistryKey
             Setting = My.Computer.Registry.CurrentUser.OpenSubKey("SOFTWARE\VB and VBA Program Settings\SuffixEditorSettings", True)
 
             If Setting IsNot Nothing Then
-                Dim strSubKeyNames() As String
-                strSubKeyNames = Setting.GetSubKeyNames()
                 Dim strValueNames() As String
                 strValueNames = Setting.GetValueNames()
 
@@ -161,13 +157,11 @@ Public Class LocatorSuffixEditorForm
         CurrentSelectionName.Text = CurrentPatternName.Text
         CurrentFindText.Text = CurrentFindString.Text
         CurrentReplaceText.Text = CurrentReplaceString.Text
-        CurrentSelectionName.Text = CurrentPatternName.Text
-        SavedSettingsComboBox.SelectedItem = SavedSettingsComboBox.SelectedItem
 
         ' Delete before setting so the key keeps exactly one value, even when the new name equals
         ' the old one. The load code relies on this.
         Dim ValToDelete As String
-        ValToDelete = Editor.GetValueNames()(0).ToString
+        ValToDelete = Editor.GetValueNames()(0)
         Editor.DeleteValue(ValToDelete)
         Editor.SetValue(CurrentSelectionName.Text, CurrentFindText.Text)
         Editor.Close()
